@@ -715,7 +715,7 @@ Public Class SiteDLs
             buttonGetRemoteLogsList.Enabled = True
         End If
     End Sub
-    Private Sub comboboxLogsURL_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxLogsURL.LostFocus
+    Private Sub comboboxLogsURL_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxLogsURL.Leave
         '2014, May 17
 
         stringLogsURL = comboboxLogsURL.Text
