@@ -51,6 +51,37 @@ Module Harness
         Return messages
     End Function
 
+    ' "Download to this Directory:" with the folder browser answered as a user would.
+    Sub ChooseFolder(window As Global.SiteDLs.SiteDLs, folder As String)
+        Modal(Sub() window.buttonSelectDir.PerformClick(),
+              answer:=Sub(dialog)
+                          Dim browser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
+                          browser.SelectedPath = folder
+                          dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                      End Sub)
+    End Sub
+
+    ' Fills in the site, chooses a new download folder and lists the logs; returns that folder.
+    Function ListLogs(window As Global.SiteDLs.SiteDLs, site As Servers) As String
+        Dim folder = NewFolder()
+        ChooseFolder(window, folder.TrimEnd("/"c))
+        window.comboboxLogsURL.Text = site.FtpURL
+        window.textboxRemoteUsrName.Text = Servers.User
+        window.textboxRemoteUsrPwd.Text = Servers.Password
+        Assert.Empty(Modal(Sub() window.buttonGetRemoteLogsList.PerformClick()))
+        Return folder
+    End Function
+
+    Function Download(window As Global.SiteDLs.SiteDLs, name As String) As List(Of String)
+        window.comboboxRemoteLogsList.SelectedItem = name
+        Return Modal(Sub() window.buttonDownloadFile.PerformClick())
+    End Function
+
+    ' Raises a control's event as the user's key stroke would, through its protected On… method.
+    Sub Raise(target As Control, onMethod As String, e As EventArgs)
+        target.GetType().GetMethod(onMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
     Function FreePort() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()

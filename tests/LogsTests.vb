@@ -1,5 +1,4 @@
 Imports System.IO.Compression
-Imports System.Reflection
 
 ' The FTP jobs of the main window, against the local FTP server.
 <Collection("SiteDLs")>
@@ -10,32 +9,6 @@ Public Class LogsTests
     Public Sub New(site As Servers)
         Me.site = site
     End Sub
-
-    ' "Download to this Directory:" with the folder browser answered as a user would.
-    Private Sub ChooseFolder(window As Global.SiteDLs.SiteDLs, folder As String)
-        Modal(Sub() window.buttonSelectDir.PerformClick(),
-              answer:=Sub(dialog)
-                          Dim browser = CType(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog)
-                          browser.SelectedPath = folder
-                          dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                      End Sub)
-    End Sub
-
-    ' Fills in the site, chooses a new download folder and lists the logs; returns that folder.
-    Private Function ListLogs(window As Global.SiteDLs.SiteDLs) As String
-        Dim folder = NewFolder()
-        ChooseFolder(window, folder.TrimEnd("/"c))
-        window.comboboxLogsURL.Text = site.FtpURL
-        window.textboxRemoteUsrName.Text = Servers.User
-        window.textboxRemoteUsrPwd.Text = Servers.Password
-        Assert.Empty(Modal(Sub() window.buttonGetRemoteLogsList.PerformClick()))
-        Return folder
-    End Function
-
-    Private Function Download(window As Global.SiteDLs.SiteDLs, name As String) As List(Of String)
-        window.comboboxRemoteLogsList.SelectedItem = name
-        Return Modal(Sub() window.buttonDownloadFile.PerformClick())
-    End Function
 
     <Fact>
     Public Sub ChosenFolderGetsItsSeparatorAndEnablesTheList()
@@ -58,7 +31,7 @@ Public Class LogsTests
         Assert.Contains("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
 
         window.comboboxLogsURL.SelectedItem = "ftp://example.test/logs/"
-        window.comboboxLogsURL.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(window.comboboxLogsURL, {New KeyEventArgs(Keys.Delete)})
+        Raise(window.comboboxLogsURL, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Assert.DoesNotContain("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
 
         window.comboboxLogsURL.Items.Add("ftp://other.test/")
@@ -71,7 +44,7 @@ Public Class LogsTests
     Public Sub ListsTheLogsAndDownloadsThePlainOne()
         File.WriteAllText(site.LogsFolder & "plain.log", "GET /index.html 200" & vbLf & "GET /missing 404" & vbLf)
         Dim window = MainForm()
-        Dim folder = ListLogs(window)
+        Dim folder = ListLogs(window, site)
         Assert.Contains("plain.log", window.comboboxRemoteLogsList.Items.Cast(Of String)())
         Assert.True(window.buttonDownloadFile.Enabled)
 
@@ -85,7 +58,7 @@ Public Class LogsTests
     <Fact>
     Public Sub ListingNeedsUserPasswordAndFolder()
         Dim window = MainForm()
-        ListLogs(window)
+        ListLogs(window, site)
         window.textboxRemoteUsrPwd.Text = ""
         window.comboboxRemoteLogsList.Items.Clear()
         Dim messages = Modal(Sub() window.buttonGetRemoteLogsList.PerformClick())
@@ -98,7 +71,7 @@ Public Class LogsTests
         File.WriteAllText(site.LogsFolder & "...", "not a log")
         File.WriteAllText(site.LogsFolder & "kept.log", "GET / 200")
         Dim window = MainForm()
-        Dim folder = ListLogs(window)
+        Dim folder = ListLogs(window, site)
         Assert.Equal({"The selected log has an invalid file name:  ..."}, Download(window, "..."))
 
         Directory.Delete(folder)
@@ -113,7 +86,7 @@ Public Class LogsTests
             packed.Write(bytes, 0, bytes.Length)
         End Using
         Dim window = MainForm()
-        Dim folder = ListLogs(window)
+        Dim folder = ListLogs(window, site)
         Assert.Empty(Download(window, "day.log.gz"))
         Assert.Equal("GET /gz 200" & vbLf, File.ReadAllText(folder & "day.log"))
         Assert.Equal(folder.TrimEnd("/"c) & "\day.log", window.textboxLogFileName.Text)
@@ -130,7 +103,7 @@ Public Class LogsTests
             End Using
         End Using
         Dim window = MainForm()
-        Dim folder = ListLogs(window)
+        Dim folder = ListLogs(window, site)
         Assert.Empty(Download(window, "week.log.zip"))
         Assert.Equal("GET /zip 200" & vbLf, File.ReadAllText(folder & "week.log"))
         Assert.False(File.Exists(Path.Combine(folder, "..", "escaped.log")))
