@@ -369,7 +369,6 @@ Public Class SiteDLs
         Select Case fextnsn
             Case ".ZIP"
                 Dim srcStream As New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
-                Dim dstnStream As New FileStream(dstnFile, FileMode.Create, FileAccess.Write)
                 Try
                     Using xzip As ZipFile = ZipFile.Read(srcFileX)
                         xzip.Encryption = EncryptionAlgorithm.None
@@ -390,7 +389,6 @@ Public Class SiteDLs
                     MessageBox.Show("ZIP decompression exception.")
                 End Try
                 srcStream.Close()
-                dstnStream.Close()
             Case ".GZ"  ' Compression source file format is .GZ - GNU zip
                 ifile = New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
                 ofile = New FileStream(dstnFileX, FileMode.Create, FileAccess.Write)

@@ -104,8 +104,10 @@ Public Class LogsTests
         End Using
         Dim window = MainForm()
         Dim folder = ListLogs(window, site)
+        File.Delete(Path.Combine(Environment.CurrentDirectory, "week.log"))
         Assert.Empty(Download(window, "week.log.zip"))
         Assert.Equal("GET /zip 200" & vbLf, File.ReadAllText(folder & "week.log"))
         Assert.False(File.Exists(Path.Combine(folder, "..", "escaped.log")))
+        Assert.False(File.Exists(Path.Combine(Environment.CurrentDirectory, "week.log")))
     End Sub
 End Class
