@@ -94,6 +94,8 @@ Module Harness
     Function StartServer(arguments As String, port As Integer) As Process
         Dim server = Process.Start(New ProcessStartInfo("/usr/bin/python3", arguments) With {
                                    .UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True})
+        server.BeginErrorReadLine()
+        server.BeginOutputReadLine()
         For attempt = 1 To 100
             Try
                 Using client As New TcpClient("127.0.0.1", port)
