@@ -158,6 +158,7 @@ Public Class SiteDLs
             MessageBox.Show("Connection timed out.  Please try again later." & _
                             Environment.NewLine & Environment.NewLine & "Error:  " & ex.Message, _
                             "Connection Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         Catch ex As Exception
             MessageBox.Show("Make sure that you have internet access." & _
                             Environment.NewLine & Environment.NewLine & "Error:  " & ex.Message, _
@@ -329,11 +330,16 @@ Public Class SiteDLs
             MessageBox.Show("Connection timed out.  Please try again later." &
                             Environment.NewLine & Environment.NewLine & "Error:  " & ex.Message,
                             "Connection Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         Catch ex As Exception
             Cursor = Cursors.Default
             MessageBox.Show("Connection timed out.  Please try again later." &
                             Environment.NewLine & Environment.NewLine & "Error:  " & ex.Message,
                             "Connection Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        Finally
+            If wstreamLocalDownload IsNot Nothing Then wstreamLocalDownload.Close()
+            If rstreamFTPdownload IsNot Nothing Then rstreamFTPdownload.Close()
         End Try
 
         ' Enable group searchbox and textboxs
@@ -384,6 +390,7 @@ Public Class SiteDLs
                 Catch ex As BadPasswordException
                     MessageBox.Show("SiteDLs encountered an invalid password during the decryption process." & Environment.NewLine & Environment.NewLine & _
                                     "Message:  " & ex.Message, "Bad Password", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    srcStream.Close()
                     Exit Sub            ' Just exit if bad password.
                 Catch ex As Exception
                     MessageBox.Show("ZIP decompression exception.")
@@ -393,14 +400,20 @@ Public Class SiteDLs
                 ifile = New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
                 ofile = New FileStream(dstnFileX, FileMode.Create, FileAccess.Write)
                 Dim zipGZip = New GZipStream(ifile, CompressionMode.Decompress)
-                Do
-                    ' Read the file
-                    intLength = zipGZip.Read(byteBuffer, 0, byteBuffer.Length)
-                    ' Write to disk
-                    ofile.Write(byteBuffer, 0, intLength)
-                Loop While intLength > 0
-                ifile.Close()
-                ofile.Close()
+                Try
+                    Do
+                        ' Read the file
+                        intLength = zipGZip.Read(byteBuffer, 0, byteBuffer.Length)
+                        ' Write to disk
+                        ofile.Write(byteBuffer, 0, intLength)
+                    Loop While intLength > 0
+                Catch ex As Exception
+                    MessageBox.Show("GZ decompression exception.")
+                Finally
+                    zipGZip.Close()
+                    ifile.Close()
+                    ofile.Close()
+                End Try
         End Select
     End Sub
     Private Sub SiteDLs_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing

@@ -93,6 +93,19 @@ Public Class LogsTests
     End Sub
 
     <Fact>
+    Public Sub FailedDownloadIsNotUnpackedAndCorruptGzIsReported()
+        File.WriteAllText(site.LogsFolder & "corrupt.log.gz", "not gzip data")
+        File.WriteAllText(site.LogsFolder & "removed.log.gz", "")
+        Dim window = MainForm()
+        Dim folder = ListLogs(window, site)
+        Assert.Equal({"GZ decompression exception."}, Download(window, "corrupt.log.gz"))
+
+        File.Delete(site.LogsFolder & "removed.log.gz")
+        Assert.StartsWith("Connection timed out.", Download(window, "removed.log.gz").Single())
+        Assert.Equal(folder.TrimEnd("/"c) & "\corrupt.log", window.textboxLogFileName.Text)
+    End Sub
+
+    <Fact>
     Public Sub ZipLogIsExtractedAndEntriesOutsideTheFolderAreSkipped()
         Using archive As New ZipArchive(File.Create(site.LogsFolder & "week.log.zip"), ZipArchiveMode.Create)
             Using entry As New StreamWriter(archive.CreateEntry("week.log").Open())
