@@ -510,9 +510,11 @@ Public Class SiteDLs
         Else
             stringRemSiteUserName = textboxRemoteUsrName.Text.ToString
             stringRemSiteUserPwd = textboxRemoteUsrPwd.Text.ToString
-            'Clear list box
+            'Clear list box; no log can be downloaded until a new list is in
             comboboxRemoteLogsList.Items.Clear()
+            buttonDownloadFile.Enabled = False
             'Start getting a listing of files in the Webserver.
+            Dim streamFTPwebfiles As StreamReader = Nothing
             Try
                 ' Get the URL where the logs are located.  The tail '/' was already added.
                 stringRemoteURLwhereLogsAre = comboboxLogsURL.Text.ToString
@@ -522,7 +524,7 @@ Public Class SiteDLs
                 requestFTPwebfiles.Method = WebRequestMethods.Ftp.ListDirectory
                 requestFTPwebfiles.Credentials = New NetworkCredential(stringRemSiteUserName, stringRemSiteUserPwd)
                 requestFTPwebfiles.Timeout = 20000
-                Dim streamFTPwebfiles As New StreamReader(requestFTPwebfiles.GetResponse().GetResponseStream())
+                streamFTPwebfiles = New StreamReader(requestFTPwebfiles.GetResponse().GetResponseStream())
                 strLine = streamFTPwebfiles.ReadLine()
                 comboboxRemoteLogsList.Items.Clear()
                 ' Display file
@@ -530,7 +532,7 @@ Public Class SiteDLs
                     comboboxRemoteLogsList.Items.Add(strLine)
                 End If
                 Dim lstFile As List(Of String) = New List(Of String)()
-                Do While (streamFTPwebfiles.Peek >= 0)
+                Do While Not streamFTPwebfiles.EndOfStream
                     lstFile.Add(strLine)
                     strLine = streamFTPwebfiles.ReadLine()
                     comboboxRemoteLogsList.Items.Add(strLine)
@@ -548,6 +550,8 @@ Public Class SiteDLs
             Catch ex As Exception
                 MessageBox.Show("Get Logs Error = " & ex.Message)
                 Me.Cursor = Cursors.Default
+            Finally
+                If streamFTPwebfiles IsNot Nothing Then streamFTPwebfiles.Close()
             End Try
         End If
     End Sub

@@ -64,6 +64,13 @@ Public Class LogsTests
         Dim messages = Modal(Sub() window.buttonGetRemoteLogsList.PerformClick())
         Assert.Equal({"Missing Username or Password or Download Directory."}, messages)
         Assert.Empty(window.comboboxRemoteLogsList.Items)
+
+        ' A failed listing leaves nothing to download
+        ListLogs(window, site)
+        window.textboxRemoteUsrPwd.Text = "wrong-pass"
+        Assert.StartsWith("Get Logs Error = ", Modal(Sub() window.buttonGetRemoteLogsList.PerformClick()).Single())
+        Assert.Empty(window.comboboxRemoteLogsList.Items)
+        Assert.False(window.buttonDownloadFile.Enabled)
     End Sub
 
     <Fact>
