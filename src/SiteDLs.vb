@@ -757,7 +757,8 @@ Public Class SiteDLs
     Private Sub comboboxLogsURL_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles comboboxLogsURL.KeyDown
 
         '2014, May 17
-        If e.KeyCode = Keys.Delete Then
+        If e.KeyCode = Keys.Delete AndAlso comboboxLogsURL.SelectedIndex >= 0 AndAlso
+            comboboxLogsURL.SelectionLength = comboboxLogsURL.Text.Length Then
             comboboxLogsURL.Items.RemoveAt(comboboxLogsURL.SelectedIndex)
         End If
     End Sub
@@ -826,7 +827,9 @@ Public Class SiteDLs
     End Sub
     Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItemDelete.Click
         '2014, May 17
-        comboboxLogsURL.Items.RemoveAt(comboboxLogsURL.SelectedIndex)
+        If comboboxLogsURL.SelectedIndex >= 0 Then
+            comboboxLogsURL.Items.RemoveAt(comboboxLogsURL.SelectedIndex)
+        End If
     End Sub
 
     Private Shared Function IsWithinFolder(ByVal baseFolder As String, ByVal candidate As String) As Boolean

@@ -30,6 +30,17 @@ Public Class LogsTests
         Assert.Equal("ftp://example.test/logs/", window.comboboxLogsURL.Text)
         Assert.Contains("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
 
+        ' Delete while the text is edited (caret in a chosen URL, or a typed one) leaves the list alone
+        window.comboboxLogsURL.SelectedItem = "ftp://example.test/logs/"
+        window.comboboxLogsURL.Select(3, 0)
+        Raise(window.comboboxLogsURL, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Contains("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
+        window.comboboxLogsURL.SelectedIndex = -1
+        window.comboboxLogsURL.Text = "ftp://typed.test/"
+        Raise(window.comboboxLogsURL, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        window.ToolStripMenuItemDelete.PerformClick()
+        Assert.Contains("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
+
         window.comboboxLogsURL.SelectedItem = "ftp://example.test/logs/"
         Raise(window.comboboxLogsURL, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Assert.DoesNotContain("ftp://example.test/logs/", window.comboboxLogsURL.Items.Cast(Of String)())
