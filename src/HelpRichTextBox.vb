@@ -11,7 +11,7 @@ Public Class HelpRichTextBox
         Me.Close()
     End Sub
 
-    Private Sub HelpTextBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub HelpRichTextBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' Setting Rtf parses the resource as RTF; text that is not valid RTF throws
             ' ArgumentException, which the general handler below catches.

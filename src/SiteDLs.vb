@@ -730,7 +730,7 @@ Public Class SiteDLs
             buttonGetRemoteLogsList.Enabled = True
         End If
     End Sub
-    Private Sub comboboxLogsURL_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxLogsURL.Leave
+    Private Sub comboboxLogsURL_NormalizeOnLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxLogsURL.Leave
         '2014, May 17
 
         stringLogsURL = comboboxLogsURL.Text
@@ -825,7 +825,7 @@ Public Class SiteDLs
             ContextMenuStrip1.Show(Control.MousePosition)
         End If
     End Sub
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItemDelete.Click
+    Private Sub ToolStripMenuItemDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItemDelete.Click
         '2014, May 17
         If comboboxLogsURL.SelectedIndex >= 0 Then
             comboboxLogsURL.Items.RemoveAt(comboboxLogsURL.SelectedIndex)

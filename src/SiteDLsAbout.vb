@@ -1,6 +1,6 @@
 Public NotInheritable Class SiteDLsAbout
 
-    Private Sub AboutBox1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SiteDLsAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Initialize the text displayed on the About Box.
         Me.LabelVersion.Text = System.String.Format("Version {0}", My.Application.Info.Version.ToString)
