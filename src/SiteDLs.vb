@@ -263,8 +263,8 @@ Public Class SiteDLs
         ' Get the long file extension
         stringDownloadedLogFileExtensionX = Path.GetExtension(stringDownloadThisLog).ToUpper
         ' Get the short file name extension
-        If stringDownloadedLogFileExtensionX = ".GZ" Or
-            stringDownloadedLogFileExtensionX = ".ZIP" Then
+        If stringDownloadedLogFileExtensionX = stringconstGzExt Or
+            stringDownloadedLogFileExtensionX = stringconstZipExt Then
             ' Use file name without extension for downloaded log file
             stringLocallySavedLogFile = Path.GetFileNameWithoutExtension(stringDownloadThisLog)
         Else
@@ -347,8 +347,8 @@ Public Class SiteDLs
         groupboxSearch.Enabled = True
 
         ' Go decompress if a compressed log file
-        If stringDownloadedLogFileExtensionX = ".GZ" Or
-            stringDownloadedLogFileExtensionX = ".ZIP" Then
+        If stringDownloadedLogFileExtensionX = stringconstGzExt Or
+            stringDownloadedLogFileExtensionX = stringconstZipExt Then
             subDecompress(stringLocalPath & stringDownloadThisLog, stringLocallySavedLogFile,
                           stringDownloadedLogFileExtensionX, stringLocalPath)  ' filein fileoutwoext fileouterrordescriptor stringlocalpath
         End If
@@ -373,7 +373,7 @@ Public Class SiteDLs
 
         ' Test archive extension
         Select Case fextnsn
-            Case ".ZIP"
+            Case stringconstZipExt
                 Dim srcStream As New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
                 Try
                     Using xzip As ZipFile = ZipFile.Read(srcFileX)
@@ -396,7 +396,7 @@ Public Class SiteDLs
                     MessageBox.Show("ZIP decompression exception.")
                 End Try
                 srcStream.Close()
-            Case ".GZ"  ' Compression source file format is .GZ - GNU zip
+            Case stringconstGzExt  ' Compression source file format is .GZ - GNU zip
                 ifile = New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
                 ofile = New FileStream(dstnFileX, FileMode.Create, FileAccess.Write)
                 Dim zipGZip = New GZipStream(ifile, CompressionMode.Decompress)
@@ -777,13 +777,13 @@ Public Class SiteDLs
     Private Sub radiobuttonNotepad_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radiobuttonNotepad.CheckedChanged
         '2014, May 17
         If radiobuttonNotepad.Checked Then
-            stringSelectedViewer = "notepad.exe"
+            stringSelectedViewer = stringconstNotepad
         End If
     End Sub
     Private Sub radiobuttonWordpad_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radiobuttonWordpad.CheckedChanged
         '2014, May 17
         If radiobuttonWordpad.Checked Then
-            stringSelectedViewer = "wordpad.exe"
+            stringSelectedViewer = stringconstWordpad
         End If
     End Sub
     Private Sub textboxRemoteUsrName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textboxRemoteUsrName.TextChanged
