@@ -222,8 +222,8 @@ Public Class SiteDLs
     Private Sub subCheckForUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuitemUpdates.Click
         '2014, May 17
 
-        Dim newVersionDownloadDestinationFolder As String = Path.GetTempPath().ToString
-        Dim versionInfoDownloadDestinationFile As String = Path.GetTempPath().ToString & "SVI.txt"
+        Dim newVersionDownloadDestinationFolder As String = Path.GetTempPath()
+        Dim versionInfoDownloadDestinationFile As String = Path.GetTempPath() & "SVI.txt"
         Me.Refresh()
         Cursor = Cursors.AppStarting
         subCheckForNewVersion(stringSiteDLsCurrentVersion, stringSiteDLsSetupURL, stringSiteDLsVersionInfoURL, _
@@ -279,7 +279,7 @@ Public Class SiteDLs
         ' Check if theres a local output directory specified.
         If Not Directory.Exists(stringLocalPath) Or stringLocalPath.Length = 0 Then
             MessageBox.Show("No such directory/folder", "Invalid directory", MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation)
-            textboxOutputDir.Text = Path.GetPathRoot(Environment.CurrentDirectory).ToString
+            textboxOutputDir.Text = Path.GetPathRoot(Environment.CurrentDirectory)
             textboxOutputDir.Focus()    ' focus the selected portion of the directory
             Exit Sub                    ' nothing different
         End If
@@ -355,9 +355,7 @@ Public Class SiteDLs
     End Sub
     Private Sub subDecompress(ByVal fi As String, ByVal fo As String, ByVal fe As String, ByVal fp As String)    ' file in, file out, 
         Dim srcFile As String = fi            ' compressed file
-        Dim srcFileX As String            ' compressed file path
-        Dim dstnFile As String = fo           ' decompressed file
-        Dim dstnFileX As String = fp & fo     ' decompressed file to be saved to this directory and name
+        Dim dstnFile As String = fp & fo     ' decompressed file to be saved to this directory and name
         Dim fextnsn As String = fe.ToUpper
         Dim fpath As String = fp              ' file path
         Dim byteBuffer(100) As Byte
@@ -365,8 +363,6 @@ Public Class SiteDLs
         Dim ifile As FileStream               ' file to be decompress
         Dim ofile As FileStream               ' decompressed file
 
-        srcFileX = srcFile
-        fpath = fp           ' File path
         If fpath.Substring(fpath.Length - 1, 1) = "/" Then
             fpath = fpath.Substring(0, fpath.Length - 1)
         End If
@@ -374,9 +370,9 @@ Public Class SiteDLs
         ' Test archive extension
         Select Case fextnsn
             Case stringconstZipExt
-                Dim srcStream As New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
+                Dim srcStream As New FileStream(srcFile, FileMode.Open, FileAccess.Read)
                 Try
-                    Using xzip As ZipFile = ZipFile.Read(srcFileX)
+                    Using xzip As ZipFile = ZipFile.Read(srcFile)
                         xzip.Encryption = EncryptionAlgorithm.None
                         xzip.ExtractExistingFile = ExtractExistingFileAction.OverwriteSilently
                         For Each entry As ZipEntry In xzip
@@ -397,8 +393,8 @@ Public Class SiteDLs
                 End Try
                 srcStream.Close()
             Case stringconstGzExt  ' Compression source file format is .GZ - GNU zip
-                ifile = New FileStream(srcFileX, FileMode.Open, FileAccess.Read)
-                ofile = New FileStream(dstnFileX, FileMode.Create, FileAccess.Write)
+                ifile = New FileStream(srcFile, FileMode.Open, FileAccess.Read)
+                ofile = New FileStream(dstnFile, FileMode.Create, FileAccess.Write)
                 Dim zipGZip = New GZipStream(ifile, CompressionMode.Decompress)
                 Try
                     Do
@@ -502,14 +498,14 @@ Public Class SiteDLs
 
         '2014, May 17
 
-        If String.IsNullOrEmpty(textboxRemoteUsrName.Text.ToString) Or String.IsNullOrEmpty(textboxRemoteUsrPwd.Text.ToString) Or
-            String.IsNullOrEmpty(textboxOutputDir.Text.ToString) Then
+        If String.IsNullOrEmpty(textboxRemoteUsrName.Text) Or String.IsNullOrEmpty(textboxRemoteUsrPwd.Text) Or
+            String.IsNullOrEmpty(textboxOutputDir.Text) Then
             MessageBox.Show("Missing Username or Password or Download Directory.", "Missing required field",
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         Else
-            stringRemSiteUserName = textboxRemoteUsrName.Text.ToString
-            stringRemSiteUserPwd = textboxRemoteUsrPwd.Text.ToString
+            stringRemSiteUserName = textboxRemoteUsrName.Text
+            stringRemSiteUserPwd = textboxRemoteUsrPwd.Text
             'Clear list box; no log can be downloaded until a new list is in
             comboboxRemoteLogsList.Items.Clear()
             buttonDownloadFile.Enabled = False
@@ -517,7 +513,7 @@ Public Class SiteDLs
             Dim streamFTPwebfiles As StreamReader = Nothing
             Try
                 ' Get the URL where the logs are located.  The tail '/' was already added.
-                stringRemoteURLwhereLogsAre = comboboxLogsURL.Text.ToString
+                stringRemoteURLwhereLogsAre = comboboxLogsURL.Text
                 Dim requestFTPwebfiles As FtpWebRequest = DirectCast(FtpWebRequest.Create(stringRemoteURLwhereLogsAre), FtpWebRequest)
                 Dim strLine As String
                 Me.Cursor = Cursors.WaitCursor     'cursors advise program is working.
@@ -721,7 +717,7 @@ Public Class SiteDLs
         fb.SelectedPath = Path.GetPathRoot(Environment.CurrentDirectory)
         fb.Description = "Select the output directory"
         If fb.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            stringLocalFileDir = fb.SelectedPath.ToString
+            stringLocalFileDir = fb.SelectedPath
             textboxOutputDir.Text = stringLocalFileDir
             If stringLocalFileDir.Substring(stringLocalFileDir.Length - 1, 1) <> "\" Then
                 stringLocalFileDir += "\"
@@ -737,14 +733,12 @@ Public Class SiteDLs
         If stringLogsURL.Length > 0 Then
             '1 First check of the last character of the string.
             If stringLogsURL.Substring(stringLogsURL.Length - 1, 1) = "\" Then
-                Dim strsx As String = stringLogsURL.Replace("\"c, "/"c)  'replace "\" with "/"
-                stringLogsURL = strsx
+                stringLogsURL = stringLogsURL.Replace("\"c, "/"c)  'replace "\" with "/"
                 comboboxLogsURL.Text = stringLogsURL
             End If
             '2 Check if the last character is "/".
             If stringLogsURL.Substring(stringLogsURL.Length - 1, 1) <> "/" Then  '2nd check
-                Dim strs As String = stringLogsURL.Replace("\"c, "/"c)  'replace "\" with "/"
-                stringLogsURL = strs
+                stringLogsURL = stringLogsURL.Replace("\"c, "/"c)  'replace "\" with "/"
                 stringLogsURL += "/"
                 comboboxLogsURL.Text = stringLogsURL
             End If
