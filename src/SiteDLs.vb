@@ -246,8 +246,8 @@ Public Class SiteDLs
         Dim stringSiteLogUserPwd As String
         Dim byteBuffer() As Byte = New Byte(1023) {}
         Dim intLength As Int32                  ' number of bytes read
-        Dim rstreamFTPdownload As Stream        ' remote host file stream
-        Dim wstreamLocalDownload As Stream      ' local file stream
+        Dim rstreamFTPdownload As Stream = Nothing  ' remote host file stream
+        Dim wstreamLocalDownload As Stream = Nothing  ' local file stream
         Dim intLogFileSz As New Int32
         Dim intPreviousLogFileSz As New Int32
         Dim intNewLogFileSz As New Int32
