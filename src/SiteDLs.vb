@@ -323,8 +323,6 @@ Public Class SiteDLs
                     progressbarDownload.Refresh()
                 End If
             End While
-            wstreamLocalDownload.Close()
-            rstreamFTPdownload.Close()
         Catch ex As TimeoutException
             Cursor = Cursors.Default
             MessageBox.Show("Connection timed out.  Please try again later." &
@@ -386,12 +384,12 @@ Public Class SiteDLs
                 Catch ex As BadPasswordException
                     MessageBox.Show("SiteDLs encountered an invalid password during the decryption process." & Environment.NewLine & Environment.NewLine & _
                                     "Message:  " & ex.Message, "Bad Password", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    srcStream.Close()
                     Exit Sub            ' Just exit if bad password.
                 Catch ex As Exception
                     MessageBox.Show("ZIP decompression exception.")
+                Finally
+                    srcStream.Close()
                 End Try
-                srcStream.Close()
             Case stringconstGzExt  ' Compression source file format is .GZ - GNU zip
                 ifile = New FileStream(srcFile, FileMode.Open, FileAccess.Read)
                 ofile = New FileStream(dstnFile, FileMode.Create, FileAccess.Write)
@@ -536,7 +534,6 @@ Public Class SiteDLs
                 Loop
                 ' Finished getting the files list
                 comboboxRemoteLogsList.SelectedIndex = 0   ' The first item will be selected, if there is one.
-                streamFTPwebfiles.Close()
                 Me.Cursor = Cursors.Default   ' Restore cursors
                 ' Enable log download
                 buttonDownloadFile.Enabled = True
